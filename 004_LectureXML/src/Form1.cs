@@ -547,17 +547,18 @@ namespace LectureXML
 						// Detection du type de noeud
 						if(objXmlReader.LocalName.Equals("basic")) {
 							nbNoeuds++;
-							// ReadElementString returns the element's text and leaves the reader
-							// after its end tag. An element that contains child elements makes it
-							// throw XmlException.
-							totalSalaireBase += Convert.ToInt32(objXmlReader.ReadElementString());
+							// ReadString returns the element's text and leaves the reader on its end
+							// tag, so the loop's Read moves to the node right after the element. An
+							// element that contains child elements gives no number, and Convert
+							// throws FormatException.
+							totalSalaireBase += Convert.ToInt32(objXmlReader.ReadString());
 						} 
 						// Sinon détection du type de noeud
 						else if(objXmlReader.LocalName.Equals("bonus")) {
 							nbBonus++;
 							// The final output multiplies the average by 100 and adds a percent
 							// sign, so a bonus of 0.15 is shown as 15%.
-							totalBonus += Convert.ToDouble(objXmlReader.ReadElementString());
+							totalBonus += Convert.ToDouble(objXmlReader.ReadString());
 						}
 					}
 				}
@@ -601,8 +602,10 @@ namespace LectureXML
 			try {
 				// Parcours du flux XML
 				while(objXmlReader.Read()) {
-					// Si Element et Element <employee>
-					if(objXmlReader.NodeType == XmlNodeType.Element && objXmlReader.LocalName.Equals("employee")) {
+					// Si Element et Element <employee>; Skip leaves the reader on the node after
+					// the skipped element, which may be the next employee, so it is checked here
+					// again before the loop's Read.
+					while(objXmlReader.NodeType == XmlNodeType.Element && objXmlReader.LocalName.Equals("employee")) {
 						// Obtention de la valeur de l'attribut jobtype
 						string strJobType = objXmlReader.GetAttribute("jobtype");
 						// Si pas temps plein
