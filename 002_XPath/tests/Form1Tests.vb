@@ -14,6 +14,8 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Evaluer_ShowsPresetResultsWithAPoint_AndKeepsThemForAnEmptyExpression()
+        ' On a French system a number would be written with a comma, unless Form1_Load sets the point.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
         Using form As New XPath.Form1()
             form.Show()
             Dim combo As ComboBox = CType(form.Controls.Find("cmbExpression", True)(0), ComboBox)
