@@ -437,7 +437,7 @@ namespace LectureXML
 			// Mise à jour de la zone de texte
 			txtResultat.Update();
 
-			// Gestion des exceptions XML avec TRY..CATCH
+			// Gestion des exceptions XML et d'E/S avec TRY..CATCH
 			try {
 				// The whole report builds up here and replaces the box text at each node, with
 				// Update forcing a repaint so progress shows while the loop runs on the UI thread.
@@ -467,10 +467,14 @@ namespace LectureXML
 				}
 				// Fin de while
 			} // Fin de try
-			catch(XmlException theException) {
+			catch(Exception theException) {
 				// Ecriture dans la zone de texte d'un message d'erreur
 				txtResultat.AppendText("Un erreur est survenue : " + theException.Message);
 			} // Fin de catch
+			finally {
+				// Fermeture du flux XML, et du fichier qu'il a ouvert
+				objXmlReader.Close();
+			} // Fin de finally
 		}
 		
 		/// <summary>
@@ -487,7 +491,7 @@ namespace LectureXML
 			// Mise à jour de la zone de texte
 			txtResultat.Update();
 
-			// Gestion des exceptions XML avec TRY..CATCH
+			// Gestion des exceptions XML et d'E/S avec TRY..CATCH
 			try {
 				// Uses the same build-up and repaint as the detail view, but each node adds its
 				// rebuilt markup, so the box gradually shows the document as read, whitespace
@@ -503,10 +507,14 @@ namespace LectureXML
 				}
 				// Fin de while
 			} // Fin de try
-			catch(XmlException theException) {
+			catch(Exception theException) {
 				// Ecriture dans la zone de texte d'un message d'erreur
 				txtResultat.AppendText("Un erreur est survenue : " + theException.Message);
 			} // Fin de catch
+			finally {
+				// Fermeture du flux XML, et du fichier qu'il a ouvert
+				objXmlReader.Close();
+			} // Fin de finally
 		}
 
 		/// <summary>
@@ -582,6 +590,10 @@ namespace LectureXML
 				// Ecriture dans la zone de texte d'un message d'erreur
 				txtResultat.AppendText("Un erreur est survenue : " + theException.Message);
 			} // Fin de catch
+			finally {
+				// Fermeture du flux XML, et du fichier qu'il a ouvert
+				objXmlReader.Close();
+			} // Fin de finally
 		}
 		
 		/// <summary>
@@ -615,21 +627,23 @@ namespace LectureXML
 						} 
 						// Si temps plein
 						else {
+							// Employé vide (<employee .../>) : pas de balise de fin, seul l'élément est copié
+							bool bEmployeVide = objXmlReader.IsEmptyElement;
 							// Boucle sur employé courant
 							do {
 								// Traitement courant
 								txtResultat.AppendText(MyProcessNode(objXmlReader));
-								// Si Fin de Employé
-								if(objXmlReader.NodeType == XmlNodeType.EndElement && objXmlReader.LocalName.Equals("employee")){
+								// Si Employé vide ou Fin de Employé
+								if(bEmployeVide || objXmlReader.NodeType == XmlNodeType.EndElement && objXmlReader.LocalName.Equals("employee")){
 									// Fin de la boucle courante
 									break;
 								}
 							} while(objXmlReader.Read());
 							// The do-while above has copied a full-time employee from its start
-							// tag through its matching end tag. GetAttribute returns null for a
-							// missing jobtype, and that case, like any value other than fulltime,
-							// sends the element to Skip instead. A blank line then separates
-							// consecutive employees.
+							// tag through its matching end tag, or its empty element alone.
+							// GetAttribute returns null for a missing jobtype, and that case, like
+							// any value other than fulltime, sends the element to Skip instead. A
+							// blank line then separates consecutive employees.
 							txtResultat.AppendText("\r\n\r\n");
 						}
 					}
@@ -639,6 +653,10 @@ namespace LectureXML
 				// Ecriture dans la zone de texte d'un message d'erreur
 				txtResultat.AppendText("Un erreur est survenue : " + theException.Message);
 			} // Fin de catch
+			finally {
+				// Fermeture du flux XML, et du fichier qu'il a ouvert
+				objXmlReader.Close();
+			} // Fin de finally
 		}
 	}
 }

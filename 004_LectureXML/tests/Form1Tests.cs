@@ -97,5 +97,19 @@ namespace LectureXML.Tests
 			Assert.Contains("Name : employee\r\n", result);
 			Assert.Matches("----------------------------\r\nUn erreur est survenue : .+$", result);
 		}
+
+		[Theory]
+		[InlineData("btnDetails")]
+		[InlineData("btnHierarchie")]
+		public void MissingFile_ReportsTheError(string button)
+		{
+			using (var form = new Form1())
+			{
+				form.Show();
+				Find<TextBox>(form, "txtFichier").Text = "Absent.xml";
+				Find<Button>(form, button).PerformClick();
+				Assert.Matches("^Traitement du document en cours...\r\n\r\nUn erreur est survenue : .*Absent.xml", Find<TextBox>(form, "txtResultat").Text);
+			}
+		}
 	}
 }
