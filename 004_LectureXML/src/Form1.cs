@@ -354,13 +354,9 @@ namespace LectureXML
 			// successive Read calls. Types with no case here, such as DocumentType, give the empty
 			// string.
 			string ReturnString = "";
-			XmlNodeType nodeType;
-				
-			// Obtention du type de noeud
-			nodeType = reader.NodeType;
 
 			// Selon le type de noeud valeur à renvoyer
-			switch (nodeType)
+			switch (reader.NodeType)
 			{
 				// Si l'élement est un élément
 				case XmlNodeType.Element:
@@ -532,10 +528,10 @@ namespace LectureXML
 			txtResultat.Update();
 
 			// Pour assurer l'affichage avec un '.' comme séparateur
-			CultureInfo myCIclone = new CultureInfo("fr-FR");
-			myCIclone.NumberFormat.CurrencyDecimalSeparator = ".";
-			myCIclone.NumberFormat.NumberDecimalSeparator = ".";
-			Thread.CurrentThread.CurrentCulture = myCIclone;
+			CultureInfo myCultureInfo = new CultureInfo("fr-FR");
+			myCultureInfo.NumberFormat.CurrencyDecimalSeparator = ".";
+			myCultureInfo.NumberFormat.NumberDecimalSeparator = ".";
+			Thread.CurrentThread.CurrentCulture = myCultureInfo;
 
 			// Gestion des exceptions d'E/S avec TRY..CATCH
 			try {
@@ -546,7 +542,7 @@ namespace LectureXML
 				// general catch reports.
 				int totalSalaireBase = 0;
 				int nbBonus = 0;
-				double totalBonus = 0.0f;
+				double totalBonus = 0.0;
 
 				// Parcours du flux XML
 				while(objXmlReader.Read()) {

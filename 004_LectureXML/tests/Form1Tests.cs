@@ -11,7 +11,7 @@ namespace LectureXML.Tests
 {
 	public class Form1Tests
 	{
-		// The text of issue 4: no white space between tags, so a node right after a consumed element is next.
+		// No white space between tags, so a node right after a consumed element is next.
 		const string Compact = "<employees><employee id=\"1\" jobtype=\"parttime\"><salary><basic>10</basic></salary></employee><employee id=\"2\" jobtype=\"fulltime\"><salary><basic>20</basic><bonus>0.5</bonus></salary></employee></employees>";
 
 		static T Find<T>(Form form, string name) where T : Control
