@@ -112,8 +112,7 @@ Public Class Form1
                 validatingReader.ValidationType = ValidationType.Auto
             End If
 
-            Dim eventHandler As System.Xml.Schema.ValidationEventHandler = New System.Xml.Schema.ValidationEventHandler(AddressOf ValidationCallBack)
-            AddHandler validatingReader.ValidationEventHandler, eventHandler
+            AddHandler validatingReader.ValidationEventHandler, AddressOf ValidationCallBack
 
             ' The flag is a form field shared by all runs, so it must be cleared before each read.
             errorOccurred = False
