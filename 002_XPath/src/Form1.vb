@@ -70,7 +70,7 @@ Public Class Form1
         Do ' L'élément courant est area.
             ' Sets the prefix for the first child, for example "salary : ", which is used for each
             ' of that child's own children.
-            strTmp = "" & [Iterator].Current.Name & " : "
+            strTmp = [Iterator].Current.Name & " : "
             'L'élément courant est bien area.
 
             Do While ([Iterator].Current.MoveToFirstChild())
@@ -89,7 +89,7 @@ Public Class Form1
 
                     ' Sets the prefix for the next child before the Do While moves into that
                     ' child's children.
-                    strTmp = "" & [Iterator].Current.Name & " : "
+                    strTmp = [Iterator].Current.Name & " : "
 
                 Else
 
