@@ -19,12 +19,14 @@ namespace LectureXML.Tests
 			return (T)form.Controls.Find(name, true)[0];
 		}
 
-		// Shows Form1, types xml into the Contenu box when given (else reads the shipped file), clicks the button, returns the result box.
-		static string Run(string button, string xml = null)
+		// Shows Form1, types xml into the Contenu box when given (else reads the file, the shipped one unless named), clicks the button, returns the result box.
+		static string Run(string button, string xml = null, string file = null)
 		{
 			using (var form = new Form1())
 			{
 				form.Show();
+				if (file != null)
+					Find<TextBox>(form, "txtFichier").Text = file;
 				if (xml != null)
 				{
 					Find<RadioButton>(form, "rbContenu").PerformClick();
@@ -103,13 +105,7 @@ namespace LectureXML.Tests
 		[InlineData("btnHierarchie")]
 		public void MissingFile_ReportsTheError(string button)
 		{
-			using (var form = new Form1())
-			{
-				form.Show();
-				Find<TextBox>(form, "txtFichier").Text = "Absent.xml";
-				Find<Button>(form, button).PerformClick();
-				Assert.Matches("^Traitement du document en cours...\r\n\r\nUn erreur est survenue : .*Absent.xml", Find<TextBox>(form, "txtResultat").Text);
-			}
+			Assert.Matches("^Traitement du document en cours...\r\n\r\nUn erreur est survenue : .*Absent.xml", Run(button, file: "Absent.xml"));
 		}
 	}
 }
